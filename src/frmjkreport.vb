@@ -31,6 +31,7 @@ Friend Class frmjkreport
         ' alerts again even if that request fails.
         Text1.Text = ""
         jkstr = ""
+        chuliflag = 0
         
         urlstr = URL() & "?action=bianjizhiban"
         html = GetHttpInfo(urlstr)
@@ -113,7 +114,7 @@ Friend Class frmjkreport
         jkstr = ""
     End Sub
     ''' <summary>
-    ''' Timer1 fires every second but queries only when timenum exceeds 17 (18 Timer2 ticks, 180 s)
+    ''' Timer1 fires every second but queries only when timenum exceeds 11 (12 Timer2 ticks, 120 s)
     ''' or checknow is 1. Every other tick returns without doing anything.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Timer1.Tick
@@ -122,7 +123,7 @@ Friend Class frmjkreport
         Dim urlstr As String
         Dim sx() As String
         
-        If (timenum > 17) Or (checknow = 1) Then
+        If (timenum > 11) Or (checknow = 1) Then
             On Error Resume Next
             
             urlstr = URL() & "?action=sxjkinfo"
@@ -138,9 +139,9 @@ Friend Class frmjkreport
 
             sx = Split(html, "#")
             For i = 0 To UBound(sx)
-                ' An entry is appended only if it does not already occur anywhere in the box, so
-                ' repeats and text already contained in the list are skipped.
-                If InStr(Text1.Text, sx(i)) <= 0 Then
+                ' A non-empty entry is appended only if it does not already occur anywhere in the
+                ' box, so repeats and text already contained in the list are skipped.
+                If sx(i) <> "" And InStr(Text1.Text, sx(i)) <= 0 Then
                     Text1.Text = Text1.Text & sx(i) & vbCrLf
                 End If
             Next i
@@ -200,8 +201,8 @@ Friend Class frmjkreport
         If html <> "false" Then
             Label3.Text = "接口问题正由" & html & "在处理"
             If html <> myname Then
-                ' chuliflag is never reset in this class. After another person has claimed the
-                ' issue, a later "false" clears the list and stops Timer3.
+                ' After another person has claimed the issue, a later "false" clears the list and
+                ' stops Timer3; chuliflag is reset whenever the list is emptied.
                 chuliflag = 1
             End If
             Exit Sub
@@ -214,6 +215,7 @@ Friend Class frmjkreport
         
         Label3.Text = "暂未发现接口问题"
         Text1.Text = ""
+        chuliflag = 0
         Timer3.Enabled = False
         
     End Sub

@@ -1,0 +1,5 @@
+Option Strict Off
+Option Explicit On
+Friend Class Mbox
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,14 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class default_Renamed
+#Region "Windows 窗体设计器生成的代码 "
+    <System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+        MyBase.New()
+        'Windows 窗体设计器所必需的
+        InitializeComponent()
+    End Sub
+    'Windows 窗体设计器所必需的
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.Name = "default_Renamed"
+    End Sub
+#End Region 
+End Class
