@@ -132,6 +132,8 @@ Friend Class frmjkreport
             
             If html = "HttpFalse" Then
                 Mbox.Show()
+                timenum = 0
+                Timer1.Enabled = False
                 Exit Sub
             End If
             
@@ -147,8 +149,9 @@ Friend Class frmjkreport
             Next i
             
             ' The alert and beep fire only when the list has changed since the previous fetch, so
-            ' an unchanged result stays silent.
+            ' an unchanged result stays silent. New entries are unclaimed until Timer3 hears otherwise.
             If jkstr <> Text1.Text Then
+                chuliflag = 0
                 Frmad2.Show()
                 Frmad2.Text1.Visible = True
                 Frmad2.Text1.Text = "管理员请注意，有接口失效！"
@@ -202,7 +205,7 @@ Friend Class frmjkreport
             Label3.Text = "接口问题正由" & html & "在处理"
             If html <> myname Then
                 ' After another person has claimed the issue, a later "false" clears the list and
-                ' stops Timer3; chuliflag is reset whenever the list is emptied.
+                ' stops Timer3; chuliflag is reset whenever the list is emptied or gains entries.
                 chuliflag = 1
             End If
             Exit Sub
@@ -215,6 +218,7 @@ Friend Class frmjkreport
         
         Label3.Text = "暂未发现接口问题"
         Text1.Text = ""
+        jkstr = ""
         chuliflag = 0
         Timer3.Enabled = False
         

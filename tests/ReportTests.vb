@@ -164,17 +164,31 @@ Public Class ReportTests
         Ask("zhibanren&c=李四")
         Fire("Timer3_Tick")
         Assert.Equal("接口问题正由李四在处理", f.Label3.Text)
+        Ask("sxjkdele")
         Ask("bianjizhiban")
         Fire("Timer3_Tick")
         Assert.Equal("暂未发现接口问题", f.Label3.Text)
         Assert.Equal("", f.Text1.Text)
         Assert.False(f.Timer3.Enabled)
+        Alerts().Single().Close()
+        CheckNow()
+        Assert.Empty(Alerts())
 
         Record("b接口")
         CheckNow()
         Fire("Timer3_Tick")
         Assert.Equal("接口问题有待被处理", f.Label3.Text)
         Assert.Contains("b接口", f.Text1.Text)
+
+        ' A new failure, checked before Timer3 hears that 李四 is done, still waits.
+        Ask("zhibanren&c=李四")
+        Fire("Timer3_Tick")
+        Ask("bianjizhiban")
+        Record("c接口")
+        CheckNow()
+        Fire("Timer3_Tick")
+        Assert.Equal("接口问题有待被处理", f.Label3.Text)
+        Assert.Contains("c接口", f.Text1.Text)
     End Sub
 
     <Fact>
@@ -213,6 +227,16 @@ Public Class ReportTests
         server.Stop()
         Try
             CheckNow()
+            Assert.False(f.Timer1.Enabled)
+            Application.OpenForms.OfType(Of Mbox)().Single().Close()
+            For n As Integer = 1 To 12
+                Fire("Timer2_Tick")
+            Next
+            Fire("Timer1_Tick")
+            Assert.False(f.Timer1.Enabled)
+            Fire("Timer2_Tick")
+            Assert.Equal("离下次自检还有110秒", f.Label2.Text)
+            Assert.False(f.Timer1.Enabled)
             Application.OpenForms.OfType(Of Mbox)().Single().Close()
             f.Timer3.Enabled = True
             Fire("Timer3_Tick")
