@@ -31,7 +31,6 @@ Friend Class frmjkreport
         ' alerts again even if that request fails.
         Text1.Text = ""
         jkstr = ""
-        chuliflag = 0
         
         urlstr = URL() & "?action=bianjizhiban"
         html = GetHttpInfo(urlstr)
@@ -205,7 +204,7 @@ Friend Class frmjkreport
             Label3.Text = "接口问题正由" & html & "在处理"
             If html <> myname Then
                 ' After another person has claimed the issue, a later "false" clears the list and
-                ' stops Timer3; chuliflag is reset whenever the list is emptied or gains entries.
+                ' stops Timer3; chuliflag is reset whenever the list gains entries.
                 chuliflag = 1
             End If
             Exit Sub
@@ -219,7 +218,6 @@ Friend Class frmjkreport
         Label3.Text = "暂未发现接口问题"
         Text1.Text = ""
         jkstr = ""
-        chuliflag = 0
         Timer3.Enabled = False
         
     End Sub
